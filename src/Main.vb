@@ -104,7 +104,7 @@ Partial Public Class Main
     ''' Each value read through this client comes back as an Integer holding one 16-bit register. A
     ''' long is therefore split across two array elements and has to be rejoined.
     ''' </summary>
-    Private FMBMaster As ModbusClient
+    Private FMBMaster As New ModbusClient
     Private FRegisters() As Integer 'Output Bits/Registers Request
     ''' <summary>
     ''' Position and count for a read that is split into more than one request, as FRegisters holds

@@ -53,7 +53,7 @@ Partial Public Class Main
 
 #Region "Form Initialize"
 
-    Private Sub FormMain_Load(sender As Object, e As EventArgs)
+    Private Sub FormMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         StackReset()
 
