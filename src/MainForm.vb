@@ -253,4 +253,29 @@ Partial Public Class Main
 
     End Sub
 
+#Region "Buttons"
+
+    ' A failed connect is shown and leaves the form disconnected; the next tick shows a good one.
+    Private Sub Connect_Click(sender As Object, e As EventArgs) Handles Connect.Click
+        Try
+            FMBMaster.IPAddress = IPAddress.Text
+            FMBMaster.Port = Port.Text
+            FMBMaster.Connect()
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Connect")
+        End Try
+    End Sub
+
+    Private Sub Disconnect_Click(sender As Object, e As EventArgs) Handles Disconnect.Click
+        FMBMaster.Disconnect()
+    End Sub
+
+    Private Sub Options_Click(sender As Object, e As EventArgs) Handles Options.Click
+        Using Dialog As New Global.ModbusView.Options With {.PollingValue = UpdateTimer.Interval}
+            If Dialog.ShowDialog(Me) = DialogResult.OK Then UpdateTimer.Interval = Dialog.PollingValue
+        End Using
+    End Sub
+
+#End Region
+
 End Class
