@@ -276,6 +276,62 @@ Partial Public Class Main
         End Using
     End Sub
 
+    ' One handler serves a row of buttons: a row's button holds its number in Tag, and an All button,
+    ' with no Tag, serves every row.
+    Private Sub CustomAlarmOn_Click(sender As Object, e As EventArgs) Handles CustomAlarmOn1.Click, CustomAlarmOn2.Click, CustomAlarmOn3.Click, CustomAlarmOn4.Click, CustomAlarmOn5.Click, CustomAlarmOn6.Click, CustomAlarmOn7.Click, CustomAlarmOn8.Click, CustomAlarmOnAll.Click
+        WriteFlags(CustomAlarmRegisters, sender.Tag, 1)
+    End Sub
+
+    Private Sub CustomAlarmOff_Click(sender As Object, e As EventArgs) Handles CustomAlarmOff1.Click, CustomAlarmOff2.Click, CustomAlarmOff3.Click, CustomAlarmOff4.Click, CustomAlarmOff5.Click, CustomAlarmOff6.Click, CustomAlarmOff7.Click, CustomAlarmOff8.Click, CustomAlarmOffAll.Click
+        WriteFlags(CustomAlarmRegisters, sender.Tag, 0)
+    End Sub
+
+    Private Sub CustomWarningOn_Click(sender As Object, e As EventArgs) Handles CustomWarningOn1.Click, CustomWarningOn2.Click, CustomWarningOn3.Click, CustomWarningOn4.Click, CustomWarningOn5.Click, CustomWarningOn6.Click, CustomWarningOn7.Click, CustomWarningOn8.Click, CustomWarningOnAll.Click
+        WriteFlags(CustomWarningRegisters, sender.Tag, 1)
+    End Sub
+
+    Private Sub CustomWarningOff_Click(sender As Object, e As EventArgs) Handles CustomWarningOff1.Click, CustomWarningOff2.Click, CustomWarningOff3.Click, CustomWarningOff4.Click, CustomWarningOff5.Click, CustomWarningOff6.Click, CustomWarningOff7.Click, CustomWarningOff8.Click, CustomWarningOffAll.Click
+        WriteFlags(CustomWarningRegisters, sender.Tag, 0)
+    End Sub
+
+    Private Sub WriteFlags(Registers As Dictionary(Of Integer, Integer), Row As Object, Value As Integer)
+        For Each Flag In Registers
+            If Row Is Nothing OrElse Row = Flag.Key Then FMBMaster.WriteSingleRegister(Flag.Value, Value)
+        Next
+    End Sub
+
+    ' A box that holds no 32-bit integer writes nothing, and the label tells which and why.
+    Private Sub SharedMemorySend_Click(sender As Object, e As EventArgs) Handles SharedMemorySend1.Click, SharedMemorySend2.Click, SharedMemorySend3.Click, SharedMemorySend4.Click, SharedMemorySend5.Click, SharedMemorySend6.Click, SharedMemorySend7.Click, SharedMemorySend8.Click, SharedMemorySendAll.Click
+        StatusStripMemoryLabel.Text = ""
+        For Each Box In SharedMemoryBoxIndices
+            If sender.Tag IsNot Nothing AndAlso sender.Tag <> Box.Key Then Continue For
+            Dim Value As Integer
+            If Integer.TryParse(Box.Value.Text, Value) Then
+                ' High word first, the order StackPopLongRegister reads back.
+                FMBMaster.WriteMultipleRegisters(SharedMemoryRegisters(Box.Key), {Value >> 16, Value And &HFFFF})
+            Else
+                StatusStripMemoryLabel.Text = "Error: Shared memory " & Box.Key & " should be a 32-bit integer"
+            End If
+        Next
+    End Sub
+
+    Private Sub InputOn_Click(sender As Object, e As EventArgs) Handles InputOn1.Click, InputOn2.Click, InputOn3.Click, InputOn4.Click, InputOn5.Click, InputOn6.Click, InputOn7.Click, InputOn8.Click, InputOn9.Click, InputOn10.Click, InputOn11.Click, InputOn12.Click, InputOn13.Click, InputOn14.Click, InputOn15.Click, InputOn16.Click, InputOnAll.Click
+        WriteInputs(sender.Tag, True)
+    End Sub
+
+    Private Sub InputOff_Click(sender As Object, e As EventArgs) Handles InputOff1.Click, InputOff2.Click, InputOff3.Click, InputOff4.Click, InputOff5.Click, InputOff6.Click, InputOff7.Click, InputOff8.Click, InputOff9.Click, InputOff10.Click, InputOff11.Click, InputOff12.Click, InputOff13.Click, InputOff14.Click, InputOff15.Click, InputOff16.Click, InputOffAll.Click
+        WriteInputs(sender.Tag, False)
+    End Sub
+
+    ' Input n is bit n-1 of the word; the other bits stay as the controller holds them now. A closed
+    ' connection reads no word and writes nothing.
+    Private Sub WriteInputs(Row As Object, Value As Boolean)
+        Dim Mask = If(Row Is Nothing, &HFFFF, 1 << (Row - 1))
+        For Each Inputs In FMBMaster.ReadHoldingRegisters(HR_VIRTUAL_INPUTS, 1)
+            FMBMaster.WriteSingleRegister(HR_VIRTUAL_INPUTS, If(Value, Inputs Or Mask, Inputs And Not Mask))
+        Next
+    End Sub
+
 #End Region
 
 End Class
