@@ -204,7 +204,7 @@ Partial Public Class Main
         StatusStripMemoryLabel.Text = ""
 
         UpdateTimer.Enabled = True
-        UpdateTimer.Interval = IR_WORKING_OFFSET_Z
+        UpdateTimer.Interval = 100
 
         ' This runs with the Static flag still unset, so the controls start in the enabled or
         ' disabled state that matches the current connection and the value labels show Untext

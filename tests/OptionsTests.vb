@@ -18,7 +18,7 @@ Public Class OptionsTests
                              End Sub)
             Form.Options.PerformClick()
             Assert.Equal(250, Form.UpdateTimer.Interval)
-            Assert.Equal({"50", "Error: Polling value should be a positive integer", "Error: Polling value should be a positive integer", "Error: Polling value should be a positive integer"}, Refused)
+            Assert.Equal({"100", "Error: Polling value should be a positive integer", "Error: Polling value should be a positive integer", "Error: Polling value should be a positive integer"}, Refused)
 
             Form.BeginInvoke(Sub()
                                  Dim Dialog = Application.OpenForms.OfType(Of Options)().Single()
