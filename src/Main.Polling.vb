@@ -32,17 +32,17 @@ Partial Public Class Main
             Case TUpdatePhase.DISCONNECTED
                 FUpdatePhase = TUpdatePhase.IR_GET_INFO
             Case TUpdatePhase.IR_GET_INFO
-                Dim OffsetValue As Integer
-                Dim ValueCount As Integer
-                Dim CodeLength As Integer
+                Dim IR_INFO_OFFSET As Integer
+                Dim WordCount As Integer
+                Dim LongCount As Integer
 
-                OffsetValue = 0
-                ValueCount = 2
-                CodeLength = 1
+                IR_INFO_OFFSET = IR_MODBUS_INTERFACE_LEVEL
+                WordCount = 2
+                LongCount = 1
                 ' The count is the single words plus two registers per 32-bit value: 2 + 1 * 2 = 4
                 ' registers, 0 to 3. Every phase uses this formula. The pops that follow must
                 ' consume exactly that many registers, in register order.
-                StackPushRegisters(FMBMaster.ReadInputRegisters(OffsetValue, (ValueCount * 1) + (CodeLength * 2)))
+                StackPushRegisters(FMBMaster.ReadInputRegisters(IR_INFO_OFFSET, (WordCount * WORD_REGISTER_SIZE) + (LongCount * LONG_REGISTER_SIZE)))
 
                 ModbusInterfaceLevel.Text = StackPopWordRegister
 
@@ -58,20 +58,18 @@ Partial Public Class Main
                 FUpdatePhase = TUpdatePhase.IR_GET_POSITIONS_1
             Case TUpdatePhase.IR_GET_POSITIONS_1
                 Dim IR_MACHINE_COORDINATES_OFFSET As Integer
-                Dim ValueCount As Integer
-                Dim CodeLength As Integer
+                Dim WordCount As Integer
+                Dim LongCount As Integer
 
                 ' This block starts right after the four info registers. Each coordinate is a
                 ' 32-bit count of thousandths, so 12345 is shown as 12.345.
-                IR_MACHINE_COORDINATES_OFFSET = 4
-                ValueCount = 0
-                ' The count 15 comes from HR_CUSTOM_WARNING_08. It must equal the 15 coordinates
-                ' popped below (3 machine + 6 target + 6 program), which gives 30 registers, 4 to
-                ' 33. Changing that constant changes this read.
-                CodeLength = HR_CUSTOM_WARNING_08
+                IR_MACHINE_COORDINATES_OFFSET = IR_MACHINE_POSITION_X
+                WordCount = 0
+                ' 15 coordinates (3 machine + 6 target + 6 program) make 30 registers, 4 to 33.
+                LongCount = 15
 
                 ' Get all 30 16-bit input registers containing CNC coordinates (each coordinate takes 2 registers)
-                StackPushRegisters((FMBMaster.ReadInputRegisters(IR_MACHINE_COORDINATES_OFFSET, (ValueCount * 1) + (CodeLength * 2))))
+                StackPushRegisters(FMBMaster.ReadInputRegisters(IR_MACHINE_COORDINATES_OFFSET, (WordCount * WORD_REGISTER_SIZE) + (LongCount * LONG_REGISTER_SIZE)))
 
                 ' Unpack the machine coordinates
                 MachinePositionX.Text = (StackPopLongRegister / 1000).ToString("0.000")
@@ -98,17 +96,17 @@ Partial Public Class Main
                 FUpdatePhase = TUpdatePhase.IR_GET_POSITIONS_2
             Case TUpdatePhase.IR_GET_POSITIONS_2
                 Dim IR_WORKING_COORDINATES_OFFSET As Integer
-                Dim ValueCount As Integer
-                Dim CodeLength As Integer
+                Dim WordCount As Integer
+                Dim LongCount As Integer
 
                 IR_WORKING_COORDINATES_OFFSET = IR_WORKING_OFFSET_X
-                ValueCount = 0
+                WordCount = 0
                 ' 6 offsets + 6 velocities at 2 registers each make 24 registers, 46 to 69.
                 ' Velocities use the same thousandths scaling.
-                CodeLength = 12
+                LongCount = 12
 
                 ' Get all 24 16-bit input registers containing working offsets and actual feedrate components (each coordinate/velocity takes 2 registers)
-                StackPushRegisters((FMBMaster.ReadInputRegisters(IR_WORKING_COORDINATES_OFFSET, (ValueCount * 1) + (CodeLength * 2))))
+                StackPushRegisters(FMBMaster.ReadInputRegisters(IR_WORKING_COORDINATES_OFFSET, (WordCount * WORD_REGISTER_SIZE) + (LongCount * LONG_REGISTER_SIZE)))
 
                 ' Unpack the working offsets
                 WorkingOffsetX.Text = (StackPopLongRegister / 1000).ToString("0.000")
@@ -129,16 +127,16 @@ Partial Public Class Main
                 FUpdatePhase = TUpdatePhase.IR_GET_STATE
             Case TUpdatePhase.IR_GET_STATE
                 Dim IR_STATES_OFFSET As Integer
-                Dim ValueCount As Integer
-                Dim CodeLength As Integer
+                Dim WordCount As Integer
+                Dim LongCount As Integer
 
                 IR_STATES_OFFSET = IR_MAIN_CNC_STATE
-                ValueCount = 7
+                WordCount = 7
                 ' 7 words plus 1 32-bit value (the G-code line) make 9 registers, 70 to 78. The
                 ' pops below follow that layout.
-                CodeLength = 1
+                LongCount = 1
                 ' Get 9 16-bit input registers containing the machine state and status values
-                StackPushRegisters(FMBMaster.ReadInputRegisters(IR_STATES_OFFSET, (ValueCount * 1) + (CodeLength * 2)))
+                StackPushRegisters(FMBMaster.ReadInputRegisters(IR_STATES_OFFSET, (WordCount * WORD_REGISTER_SIZE) + (LongCount * LONG_REGISTER_SIZE)))
 
                 Dim CNCState As Int16
                 CNCState = StackPopWordRegister
@@ -191,18 +189,18 @@ Partial Public Class Main
                 FUpdatePhase = TUpdatePhase.IR_GET_MEMORY
             Case TUpdatePhase.IR_GET_MEMORY
                 Dim IR_SHARED_MEMORY_OFFSET As Integer
-                Dim ValueCount As Integer
-                Dim CodeLength As Integer
+                Dim WordCount As Integer
+                Dim LongCount As Integer
 
                 IR_SHARED_MEMORY_OFFSET = IR_SHARED_MEMORY_01
-                ValueCount = 0
+                WordCount = 0
                 ' 9 values at 2 registers each make 18 registers, 79 to 96: eight shared memory
                 ' slots, then the G-code command.
-                CodeLength = 9
+                LongCount = 9
 
 
                 ' Get 18 16-bit input registers containing the shared memory values mapped as long (32-bit) numbers
-                StackPushRegisters(FMBMaster.ReadInputRegisters(IR_SHARED_MEMORY_OFFSET, (ValueCount * 1) + (CodeLength * 2)))
+                StackPushRegisters(FMBMaster.ReadInputRegisters(IR_SHARED_MEMORY_OFFSET, (WordCount * WORD_REGISTER_SIZE) + (LongCount * LONG_REGISTER_SIZE)))
 
                 ' Unpack the shared memory values
                 SharedMemoryA.Text = StackPopLongRegister
@@ -219,18 +217,18 @@ Partial Public Class Main
                 FUpdatePhase = TUpdatePhase.HR_GET_ALARMS
             Case TUpdatePhase.HR_GET_ALARMS
                 Dim HR_CUSTOM_ALARMS_OFFSET As Integer
-                Dim ValueCount As Integer
-                Dim CodeLength As Integer
+                Dim WordCount As Integer
+                Dim LongCount As Integer
 
-                HR_CUSTOM_ALARMS_OFFSET = 0
-                ValueCount = 16
+                HR_CUSTOM_ALARMS_OFFSET = HR_CUSTOM_ALARM_01
+                WordCount = 16
                 ' 16 single-word registers, 0 to 15: eight custom alarms followed by eight custom
                 ' warnings.
-                CodeLength = 0
+                LongCount = 0
                 ' Get 16 16-bit holding registers containing custom alarms and custom warnings
-                StackPushRegisters(FMBMaster.ReadHoldingRegisters(HR_CUSTOM_ALARMS_OFFSET, (ValueCount * 1) + (CodeLength * 2)))
+                StackPushRegisters(FMBMaster.ReadHoldingRegisters(HR_CUSTOM_ALARMS_OFFSET, (WordCount * WORD_REGISTER_SIZE) + (LongCount * LONG_REGISTER_SIZE)))
 
-                ' Normally you read out "ValueCount" registers to pop words from the
+                ' Normally you read out "WordCount" registers to pop words from the
                 ' current register stack. In this case, you can load those with an
                 ' equivalent Dictionary object make a search and lookup the corresponding
                 ' "Text" field of the corresponding "indexed" label or sequence of labels.
@@ -255,17 +253,17 @@ Partial Public Class Main
                 FUpdatePhase = TUpdatePhase.HR_GET_MEMORY
             Case TUpdatePhase.HR_GET_MEMORY
                 Dim HR_SHARED_MEMORY_OFFSET As Integer
-                Dim ValueCount As Integer
-                Dim CodeLength As Integer
+                Dim WordCount As Integer
+                Dim LongCount As Integer
 
                 HR_SHARED_MEMORY_OFFSET = HR_SHARED_MEMORY_01
-                ValueCount = 1
+                WordCount = 1
                 ' 1 word + 8 values * 2 = 17 registers, 17 to 33. The virtual inputs word is the
                 ' last one.
-                CodeLength = 8
+                LongCount = 8
 
                 ' Get 17 16-bit holding registers containing the shared memory values mapped as long (32-bit) numbers and the virtual inputs
-                StackPushRegisters(FMBMaster.ReadHoldingRegisters(HR_SHARED_MEMORY_OFFSET, (ValueCount * 1) + (CodeLength * 2)))
+                StackPushRegisters(FMBMaster.ReadHoldingRegisters(HR_SHARED_MEMORY_OFFSET, (WordCount * WORD_REGISTER_SIZE) + (LongCount * LONG_REGISTER_SIZE)))
 
                 ' Unpack the shared memory values
                 SharedMemory1.Text = StackPopLongRegister
