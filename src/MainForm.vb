@@ -153,25 +153,25 @@ Partial Public Class Main
 
         ' Custom alarms 1 to 8 map to holding registers 0 to 7.
         CustomAlarmRegisters = New Dictionary(Of Integer, Integer) From {
-            {1, 0},
-            {2, 1},
-            {3, 2},
-            {4, 3},
-            {5, 4},
-            {6, 5},
-            {7, 6},
-            {8, 7}
+            {1, HR_CUSTOM_ALARM_01},
+            {2, HR_CUSTOM_ALARM_02},
+            {3, HR_CUSTOM_ALARM_03},
+            {4, HR_CUSTOM_ALARM_04},
+            {5, HR_CUSTOM_ALARM_05},
+            {6, HR_CUSTOM_ALARM_06},
+            {7, HR_CUSTOM_ALARM_07},
+            {8, HR_CUSTOM_ALARM_08}
             }
 
         ' Custom warnings continue the register numbering after the custom alarms.
         CustomWarningRegisters = New Dictionary(Of Integer, Integer) From {
-            {1, 8},
-            {2, 9},
-            {3, 10},
+            {1, HR_CUSTOM_WARNING_01},
+            {2, HR_CUSTOM_WARNING_02},
+            {3, HR_CUSTOM_WARNING_03},
             {4, HR_CUSTOM_WARNING_04},
-            {5, 12},
+            {5, HR_CUSTOM_WARNING_05},
             {6, HR_CUSTOM_WARNING_06},
-            {7, 14},
+            {7, HR_CUSTOM_WARNING_07},
             {8, HR_CUSTOM_WARNING_08}
             }
 
@@ -226,7 +226,7 @@ Partial Public Class Main
                     Element.Enabled = True
                 Next
                 For Each Element In ControlsDisabledWhileConnected
-                    Element.Enabled = Not True
+                    Element.Enabled = False
                 Next
             End If
             Connected = True
@@ -236,7 +236,7 @@ Partial Public Class Main
         Else
             If Connected Then
                 For Each Element In ControlsEnabledWhileConnected
-                    Element.Enabled = Not True
+                    Element.Enabled = False
                 Next
                 For Each Element In ControlsDisabledWhileConnected
                     Element.Enabled = True

@@ -16,17 +16,17 @@ Public Class Options
     ''' PollingValue and DialogResult.
     ''' </summary>
     Private Sub OK_Click(sender As Object, e As EventArgs) Handles OK.Click
-        Dim temp As Integer
+        Dim Value As Integer
 
-        If Not Integer.TryParse(Polling.Text, temp) Then
+        If Not Integer.TryParse(Polling.Text, Value) Then
             ToolStripStatusLabel1.Text = "Error: Polling value should be a positive integer"
             Exit Sub
         End If
-        If CType(Polling.Text, Integer) <= 0 Then
+        If Value <= 0 Then
             ToolStripStatusLabel1.Text = "Error: Polling value should be a positive integer"
             Exit Sub
         End If
-        PollingValue = CType(Polling.Text, Integer)
+        PollingValue = Value
         DialogResult = DialogResult.OK
         Close()
     End Sub
