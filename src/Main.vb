@@ -271,33 +271,33 @@ Partial Public Class Main
     ''' Keyed by the numeric main state. Reading the indexer with a value that has no entry throws
     ''' KeyNotFoundException, while TryGetValue returns False instead.
     ''' </summary>
-    Private MainCNCStateDictionary As System.Collections.Generic.Dictionary(Of System.Int32, System.String)
+    Private MainCNCStateDictionary As Dictionary(Of Integer, String)
 
     'Virtual outputs
-    Private VirtualOutputsIndices As System.Collections.Generic.Dictionary(Of System.Int32, System.Windows.Forms.Label)
+    Private VirtualOutputsIndices As Dictionary(Of Integer, Label)
 
     'Custom Alarms
-    Private CustomAlarmsIndices As System.Collections.Generic.Dictionary(Of System.Int32, System.Windows.Forms.Label)
+    Private CustomAlarmsIndices As Dictionary(Of Integer, Label)
 
     'Custom Warnings
-    Private CustomWarningsIndices As System.Collections.Generic.Dictionary(Of System.Int32, System.Windows.Forms.Label)
+    Private CustomWarningsIndices As Dictionary(Of Integer, Label)
 
     'Virtual Inputs
-    Private VirtualInputsIndices As System.Collections.Generic.Dictionary(Of System.Int32, System.Windows.Forms.Label)
+    Private VirtualInputsIndices As Dictionary(Of Integer, Label)
 
     'Custom Alarms and Warnings
-    Private CustomAlarmRegisters As System.Collections.Generic.Dictionary(Of System.Int32, System.Int32)
+    Private CustomAlarmRegisters As Dictionary(Of Integer, Integer)
     ''' <summary>
     ''' Warning registers start at 8, directly after the last alarm register at 7.
     ''' </summary>
-    Private CustomWarningRegisters As System.Collections.Generic.Dictionary(Of System.Int32, System.Int32)
+    Private CustomWarningRegisters As Dictionary(Of Integer, Integer)
 
     'Shared Memory
-    Private SharedMemoryBoxIndices As System.Collections.Generic.Dictionary(Of System.Int32, System.Windows.Forms.TextBox)
+    Private SharedMemoryBoxIndices As Dictionary(Of Integer, TextBox)
     ''' <summary>
     ''' Shared memory holding registers are two wide (17, 19 ... 31). Writing one slot touches two
     ''' consecutive registers, and a value placed at an even address here would overlap two slots.
     ''' </summary>
-    Private SharedMemoryRegisters As System.Collections.Generic.Dictionary(Of System.Int32, System.Int32)
+    Private SharedMemoryRegisters As Dictionary(Of Integer, Integer)
 
 End Class
