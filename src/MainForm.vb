@@ -10,7 +10,7 @@ Partial Public Class Main
         FRegistersReaded = 0
     End Sub
 
-    ' Push the reaaded data, housing the Modbus frame, onto the data stack
+    ' Push the read data, housing the Modbus frame, onto the data stack
     Private Sub StackPushRegisters(Data As Integer())
         ' The new frame replaces the previous one, and any registers not yet popped from it are
         ' dropped.
